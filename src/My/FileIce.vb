@@ -73,6 +73,9 @@ Namespace My
         ' Form1 is the main form: closing it ends the program.
         Protected Overrides Sub OnCreateMainForm()
             Me.MainForm = Global.FileIce.Form1
+            ' Mono's NotifyIcon(IContainer) leaves the icon out of Form1's components, so nothing disposed it and its
+            ' finalizer failed at exit once a balloon had shown: it goes with the form.
+            AddHandler Me.MainForm.Disposed, Sub(F, E) CType(F, Global.FileIce.Form1).NotifyIcon1.Dispose()
         End Sub
     End Class
 
