@@ -40,8 +40,6 @@ Public Module Site
                     Sessions(Sid) = F("username")
                     R.SetCookie(New Cookie("sid", Sid, "/"))
                     R.Redirect(New Uri(Q.Url, "/stats.php").ToString())
-                ElseIf User IsNot Nothing Then
-                    R.Redirect(New Uri(Q.Url, "/stats.php").ToString())
                 Else
                     Send(R, LoginPage(""))
                 End If

@@ -173,10 +173,10 @@ Namespace Mono.WebKit
             Return ""
         End Function
 
+        ''' <summary>Posts the form's named fields to its action.</summary>
         Sub Submit(Form As Element)
             Dim Fields As String = String.Join("&", From E In Elements Where E.Form Is Form AndAlso E.GetAttribute("name") <> "" Select Uri.EscapeDataString(E.GetAttribute("name")) & "=" & Uri.EscapeDataString(E.GetAttribute("value")))
-            Dim Target As String = New Uri(New Uri(Url), Form.GetAttribute("action")).GetLeftPart(UriPartial.Path)
-            If Form.GetAttribute("method").ToLower() = "post" Then Engine.Open(Target, Fields) Else Engine.Open(Target & "?" & Fields, Nothing)
+            Engine.Open(New Uri(New Uri(Url), Form.GetAttribute("action")).ToString(), Fields)
         End Sub
     End Class
 
@@ -217,7 +217,7 @@ Namespace Mono.WebKit
         End Property
 
         Sub Click()
-            If Form IsNot Nothing AndAlso (Tag = "button" OrElse GetAttribute("type").ToLower() = "submit") Then Page.Submit(Form)
+            If Form IsNot Nothing AndAlso GetAttribute("type").ToLower() = "submit" Then Page.Submit(Form)
         End Sub
     End Class
 End Namespace
