@@ -12,7 +12,8 @@ Public Class Form1
             WebBrowser1.Document.GetElementById("password").SetAttribute("value", TextBox2.Text)
             WebBrowser1.Document.GetElementById("submit").InvokeMember("click")
         Catch ex As Exception
-
+            ' The page hasn't loaded or holds no login fields, so nothing was sent: claim no login.
+            Exit Sub
         End Try
 
 
@@ -37,6 +38,8 @@ Public Class Form1
                 ' then skips this whole tick.
                 Dim getdiff As Double = WebBrowser1.Document.GetElementById("live1").InnerText.Remove(0, 1) - Label4.Text.Remove(0, 1)
                 Label4.Text = WebBrowser1.Document.GetElementById("live1").InnerText
+                ' A fall, as when today's figure starts again at midnight, is no download.
+                If getdiff <= 0 Then Exit Try
 
                 NotifyIcon1.BalloonTipTitle = "Fileice Download!"
                 NotifyIcon1.BalloonTipText = "You got a download and made " & getdiff.ToString("C") & "."

@@ -9,6 +9,8 @@ Public Class SiteTests
             Assert.Equal("$0.50", F.Label5.Text)
             Assert.Matches("^\d{1,2}:\d\d:\d\d$", F.Label6.Text)
             Assert.Equal("Fileice Login!", F.NotifyIcon1.BalloonTipTitle)
+            Login(F, "bob", "pw2")
+            Assert.Equal("You logged into ann.", F.NotifyIcon1.BalloonTipText)
         End Using
     End Sub
 
@@ -21,6 +23,9 @@ Public Class SiteTests
             Call New WebClient().DownloadString(Site & "/download.php?user=bob&amount=0.25")
             Assert.True(Until(Function() F.Label4.Text = "$0.25"))
             Assert.Equal("Fileice Download!", F.NotifyIcon1.BalloonTipTitle)
+            Assert.Equal("You got a download and made $0.25.", F.NotifyIcon1.BalloonTipText)
+            Call New WebClient().DownloadString(Site & "/download.php?user=bob&amount=-0.25")
+            Assert.True(Until(Function() F.Label4.Text = "$0.00"))
             Assert.Equal("You got a download and made $0.25.", F.NotifyIcon1.BalloonTipText)
         End Using
     End Sub
