@@ -1,5 +1,5 @@
 Public Class Form1
-    Dim first As Boolean
+    Dim synced As Boolean
 
     Private Sub SytarixTopButton1_Click(sender As System.Object, e As System.EventArgs) Handles SytarixTopButton1.Click
         Me.Close()
@@ -23,16 +23,16 @@ Public Class Form1
         NotifyIcon1.ShowBalloonTip(2)
         Timer1.Start()
         ' Reset so the next tick only resyncs the labels and raises no alert.
-        first = False
+        synced = False
     End Sub
 
     Private Sub Timer1_Tick(sender As System.Object, e As System.EventArgs) Handles Timer1.Tick
         Try
 
-            ' On the first tick after login, first is False, so the labels only take the page's
+            ' On the first tick after login, synced is False, so the labels only take the page's
             ' values without an alert. This keeps the designer's "$0.00" from counting as a
             ' download.
-            If WebBrowser1.Document.GetElementById("live1").InnerText <> Label4.Text And first = True Then
+            If WebBrowser1.Document.GetElementById("live1").InnerText <> Label4.Text And synced = True Then
                 ' Cut the leading currency sign from both strings and let VB convert the rest,
                 ' e.g. "$1.25" - "$1.00" = 0.25. Text that won't convert throws, and the Catch
                 ' then skips this whole tick.
@@ -54,7 +54,7 @@ Public Class Form1
 
 
             Label6.Text = WebBrowser1.Document.GetElementById("clock").InnerText
-            first = True
+            synced = True
             If WebBrowser1.Url.Equals("https://fileice.net/members.php") Then
                 Timer1.Stop()
             End If
